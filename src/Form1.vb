@@ -118,7 +118,7 @@ Public Class Form1
  ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
     Dim r As RectangleF
     Dim gu As GraphicsUnit = GraphicsUnit.Pixel
-    Dim pen As New Pen(Color.Black)
+    Dim pen As Pen = Pens.Black
     Dim sei As Boolean = True
     Dim i As Integer
     Dim j As Integer
