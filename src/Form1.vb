@@ -287,7 +287,9 @@ Public Class Form1
   '* 画像読み込み
   Public Function 画像読み込み(ByVal filename As String) As Boolean
     Try
-      画像 = Image.FromFile(filename)
+      Dim 新画像 As Image = Image.FromFile(filename)
+      If 画像 IsNot Nothing Then 画像.Dispose()
+      画像 = 新画像
       Return True
     Catch ex As Exception
       MessageBox.Show("画像を読み込めませんでした。", "エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
