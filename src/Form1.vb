@@ -9,7 +9,7 @@ Public Class Form1
   Public タイル(,) As Integer = New Integer(最大分割数, 最大分割数) {}
   Public タイル幅x As Integer
   Public タイル幅y As Integer
-  Public mh As Integer
+  Public メニュー高さ As Integer
   Dim 穴x As Integer
   Dim 穴y As Integer
   Dim カウント As Integer
@@ -58,7 +58,7 @@ Public Class Form1
     DoubleBuffered = True
     FormBorderStyle = Windows.Forms.FormBorderStyle.FixedSingle
     ' The menu height is added in painting and subtracted in clicks so tiles start below the menu.
-    mh = MenuStrip1.Height
+    メニュー高さ = MenuStrip1.Height
     ' The program cannot run without an image, so it exits if the default file fails to load.
     If Not 画像読み込み("image.jpg") Then
       End
@@ -75,7 +75,7 @@ Public Class Form1
     Dim y As Integer
     Dim di As Integer
     x = e.X \ タイル幅x
-    y = (e.Y - mh) \ タイル幅y
+    y = (e.Y - メニュー高さ) \ タイル幅y
     If (0 <= x And x < 分割数) And (0 <= y And y < 分割数) And Not (x = 穴x And y = 穴y) Then
       If (x = 穴x) Then
         If (y > 穴y) Then
@@ -144,10 +144,10 @@ Public Class Form1
           ' The value gives the source cell: with 分割数 4, tile 6 is cut from column 2, row 1 of the
           ' image.
           r = New RectangleF((タイル(i, j) Mod 分割数) * タイル幅x, (タイル(i, j) \ 分割数) * タイル幅y, タイル幅x, タイル幅y)
-          e.Graphics.DrawImage(画像, i * タイル幅x, j * タイル幅y + mh, r, gu)
+          e.Graphics.DrawImage(画像, i * タイル幅x, j * タイル幅y + メニュー高さ, r, gu)
         End If
         If Not sei Then
-          e.Graphics.DrawRectangle(pen, i * タイル幅x, j * タイル幅y + mh, タイル幅x, タイル幅y)
+          e.Graphics.DrawRectangle(pen, i * タイル幅x, j * タイル幅y + メニュー高さ, タイル幅x, タイル幅y)
         End If
       Next i
     Next j
@@ -224,7 +224,7 @@ Public Class Form1
     タイル幅y = 画像.Height \ 分割数
     ' Pixels left over after integer division are cropped: a 501-pixel-wide image with 4 tiles
     ' gives 125-pixel tiles and a 500-pixel client area.
-    Me.ClientSize = New Size(タイル幅x * 分割数, タイル幅y * 分割数 + mh)
+    Me.ClientSize = New Size(タイル幅x * 分割数, タイル幅y * 分割数 + メニュー高さ)
     Invalidate()
   End Sub
 

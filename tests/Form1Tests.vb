@@ -11,7 +11,7 @@ Public Class Form1Tests
 
   ' Clicks the middle of the cell in column x, row y.
   Private Sub クリック(ByVal x As Integer, ByVal y As Integer)
-    OnClick(New MouseEventArgs(MouseButtons.Left, 1, x * タイル幅x + タイル幅x \ 2, y * タイル幅y + mh + タイル幅y \ 2, 0))
+    OnClick(New MouseEventArgs(MouseButtons.Left, 1, x * タイル幅x + タイル幅x \ 2, y * タイル幅y + メニュー高さ + タイル幅y \ 2, 0))
   End Sub
 
   Private Function 穴() As Point
@@ -72,7 +72,7 @@ Public Class Form1Tests
     Assert.Equal(4, 分割数)
     Assert.True(分割4.Checked)
     Assert.True(完成盤())
-    Assert.Equal(New Size((画像.Width \ 4) * 4, (画像.Height \ 4) * 4 + mh), ClientSize)
+    Assert.Equal(New Size((画像.Width \ 4) * 4, (画像.Height \ 4) * 4 + メニュー高さ), ClientSize)
   End Sub
 
   <Fact> Sub シャッフルは合法な手で混ぜて手数を戻す()
@@ -123,12 +123,12 @@ Public Class Form1Tests
       Next
     Next
     クリック(0, 末)
-    Dim 枠 = New Point(タイル幅x, mh + タイル幅y \ 2), 最後 = New Point(末 * タイル幅x + タイル幅x \ 2, 末 * タイル幅y + mh + タイル幅y \ 2)
+    Dim 枠 = New Point(タイル幅x, メニュー高さ + タイル幅y \ 2), 最後 = New Point(末 * タイル幅x + タイル幅x \ 2, 末 * タイル幅y + メニュー高さ + タイル幅y \ 2)
     Assert.Equal(Color.Black.ToArgb(), 描画().GetPixel(枠.X, 枠.Y).ToArgb())
     クリック(末, 末)
     Dim 絵 = 描画()
     Assert.NotEqual(Color.Black.ToArgb(), 絵.GetPixel(枠.X, 枠.Y).ToArgb())
-    Assert.Equal(CType(画像, Bitmap).GetPixel(最後.X, 最後.Y - mh).ToArgb(), 絵.GetPixel(最後.X, 最後.Y).ToArgb())
+    Assert.Equal(CType(画像, Bitmap).GetPixel(最後.X, 最後.Y - メニュー高さ).ToArgb(), 絵.GetPixel(最後.X, 最後.Y).ToArgb())
     Dim 手数 = Text
     クリック(0, 末)
     Assert.True(完成盤())
@@ -153,7 +153,7 @@ Public Class Form1Tests
         If メニュー Then 項目(数 - 3).PerformClick() Else OnKeyDown(New KeyEventArgs(CType(Keys.D0 + 数, Keys)))
         Assert.Equal(数, 分割数)
         Assert.Equal({項目(数 - 3)}, 項目.Where(Function(m) m.Checked))
-        Assert.Equal(New Size((画像.Width \ 数) * 数, (画像.Height \ 数) * 数 + mh), ClientSize)
+        Assert.Equal(New Size((画像.Width \ 数) * 数, (画像.Height \ 数) * 数 + メニュー高さ), ClientSize)
         混ぜた盤か()
       Next
     Next
@@ -170,6 +170,6 @@ Public Class Form1Tests
     Assert.Equal(New Size(301, 203), 画像.Size)
     Assert.True(分割5.Checked)
     Assert.True(完成盤())
-    Assert.Equal(New Size(300, 200 + mh), ClientSize)
+    Assert.Equal(New Size(300, 200 + メニュー高さ), ClientSize)
   End Sub
 End Class
