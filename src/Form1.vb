@@ -117,8 +117,6 @@ Public Class Form1
   Private Sub Form1_Paint(ByVal sender As System.Object,
  ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
     Dim r As RectangleF
-    Dim gu As GraphicsUnit = GraphicsUnit.Pixel
-    Dim pen As Pen = Pens.Black
     Dim sei As Boolean = True
     Dim i As Integer
     Dim j As Integer
@@ -144,10 +142,10 @@ Public Class Form1
           ' The value gives the source cell: with 分割数 4, tile 6 is cut from column 2, row 1 of the
           ' image.
           r = New RectangleF((タイル(i, j) Mod 分割数) * タイル幅x, (タイル(i, j) \ 分割数) * タイル幅y, タイル幅x, タイル幅y)
-          e.Graphics.DrawImage(画像, i * タイル幅x, j * タイル幅y + メニュー高さ, r, gu)
+          e.Graphics.DrawImage(画像, i * タイル幅x, j * タイル幅y + メニュー高さ, r, GraphicsUnit.Pixel)
         End If
         If Not sei Then
-          e.Graphics.DrawRectangle(pen, i * タイル幅x, j * タイル幅y + メニュー高さ, タイル幅x, タイル幅y)
+          e.Graphics.DrawRectangle(Pens.Black, i * タイル幅x, j * タイル幅y + メニュー高さ, タイル幅x, タイル幅y)
         End If
       Next i
     Next j
