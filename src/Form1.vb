@@ -117,7 +117,7 @@ Public Class Form1
   Private Sub Form1_Paint(ByVal sender As System.Object,
  ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
     Dim r As RectangleF
-    Dim sei As Boolean = True
+    Dim 完成済み As Boolean = True
     Dim i As Integer
     Dim j As Integer
     For j = 0 To 分割数 - 1
@@ -125,13 +125,13 @@ Public Class Form1
         ' Solved means every cell holds its own index, except that the bottom-right cell may still
         ' be the hole.
         If Not (タイル(i, j) = j * 分割数 + i) And Not (i = 分割数 - 1 And j = 分割数 - 1 And タイル(i, j) = -1) Then
-          sei = False
+          完成済み = False
         End If
       Next i
     Next j
     ' Filling the last tile and moving the hole to -1 makes later clicks fail both row and column
     ' tests, so a solved board takes no more moves.
-    If sei Then
+    If 完成済み Then
       タイル(分割数 - 1, 分割数 - 1) = 分割数 * 分割数 - 1
       穴x = -1
       穴y = -1
@@ -144,7 +144,7 @@ Public Class Form1
           r = New RectangleF((タイル(i, j) Mod 分割数) * タイル幅x, (タイル(i, j) \ 分割数) * タイル幅y, タイル幅x, タイル幅y)
           e.Graphics.DrawImage(画像, i * タイル幅x, j * タイル幅y + メニュー高さ, r, GraphicsUnit.Pixel)
         End If
-        If Not sei Then
+        If Not 完成済み Then
           e.Graphics.DrawRectangle(Pens.Black, i * タイル幅x, j * タイル幅y + メニュー高さ, タイル幅x, タイル幅y)
         End If
       Next i
