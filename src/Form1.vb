@@ -273,10 +273,10 @@ Public Class Form1
 
   '* 画像読み込みダイアログ
   Public Sub 画像読み込みダイアログ()
-    Dim du As OpenFileDialog = New OpenFileDialog()
-    du.Title = "画像ファイルを選択してください"
-    If du.ShowDialog = Windows.Forms.DialogResult.OK Then
-      If 画像読み込み(du.FileName) Then
+    Dim dlg As OpenFileDialog = New OpenFileDialog()
+    dlg.Title = "画像ファイルを選択してください"
+    If dlg.ShowDialog = Windows.Forms.DialogResult.OK Then
+      If 画像読み込み(dlg.FileName) Then
         分割数セット(0)
       End If
     End If
