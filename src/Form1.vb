@@ -295,7 +295,7 @@ Public Class Form1
     End Try
   End Function
 
-  Private Sub 終了ToolStripMenuItem_Click_1(sender As System.Object, e As System.EventArgs) Handles 終了ToolStripMenuItem.Click
+  Private Sub 終了ToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles 終了ToolStripMenuItem.Click
     End
   End Sub
 End Class
